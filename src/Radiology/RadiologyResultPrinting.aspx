@@ -1,5 +1,5 @@
 <%@ Page Language="VB" MasterPageFile="~/Radiology/RadiologyMaster.master" AutoEventWireup="false"
-    Inherits="Radiology_ResultPrinting" Title="" CodeFile="~/Radiology/RadiologyResultPrinting.aspx.vb" %>
+    Inherits="Radiology_ResultPrinting" Title="" CodeBehind="../radiologyresultprinting.aspx.vb" %>
 
 <%@ Register Src="~/UIComponents/Alerts.ascx" TagName="ucAlert" TagPrefix="ucl" %>
 <%@ Register Src="~/UIComponents/ToolBar.ascx" TagName="UcToolBar" TagPrefix="uc2" %>
@@ -64,7 +64,7 @@
         <b>User : </b>&nbsp;<div id="Divuser">
         </div>
     </div>
-    <asp:UpdatePanel runat="server" ID="printupdate" style="">
+    <asp:UpdatePanel runat="server" ID="printupdate">
         <ContentTemplate>
             <input type="hidden" id="hidScrollHeight" runat="server" clientidmode="Static" />
             <div id="DivResultEntry" runat="server" style="position: absolute; top: 65px; left: 22%; width: 50%;">
@@ -92,6 +92,7 @@
                     <span id="PrintPendingButton" runat="server" style="width: 60px;" title="In Patient" class="DPButtonMiddle">Pending</span> <span style="width: 80px;" id="PrintPrintedButton" runat="server" title="In Patient" class="OIButtonRight">Printed</span> Verification
                     <span id="VerifAllButton" runat="server" title="All" class="IOButtonLeft">All</span>
                     <span id="VerifVerifiedButton" runat="server" style="width: 60px;" title="In Patient" class="DPButtonMiddle">Verified</span> <span style="width: 80px;" id="VerifiedPartialButton" runat="server" title="In Patient" class="OIButtonRight">Partial</span>
+                    <span id="spnProcedureGroups" title="Procedure Groups" style="cursor: pointer;">Groups <img src="../Img/ProcedureGroups.png" alt="" /> <span>
                             <div id="divNurseStationSel" runat="server" class="LGShadow  divNurseStationSel" style="display: none;">
                                 </div>
                             </span>
