@@ -1073,7 +1073,7 @@ Partial Class Radiology_ResultPrinting
             ' same film-details choice.
             _boolDelv = _RadBLL.SaveDeliveryOnPrinting(_dtdelv)
             If _boolDelv Then
-                _genFn.RunScript(Me, " $('#DivReportDelivery').dialog('close');", True)
+                _genFn.RunScript(Me, " $('#DivDeliverdDetails').dialog('close');", True)
                 txtDeliveredTo.Value = ""
                 ' Printing follows only a successful save, so the delivery is recorded before the
                 ' tests are marked printed.
