@@ -47,7 +47,11 @@ function dialog(selector, title) {
     return $(selector).dialog({ autoOpen: false, modal: true, width: 480, title: title, appendTo: control('printupdate') });
 }
 
+// The div's page placement (float, margins) is dropped inside the dialog, where it would push the
+// fields aside and lay the Film Details box under the buttons.
 function SetDialog() {
+    $('#DivDeliverdDetails').css({ float: 'none', margin: 0 });
+    control('chkAllFilimDetails').parent().css('margin-left', 0);
     dialog('#DivDeliverdDetails', 'Result Delivery').dialog('open');
 }
 
