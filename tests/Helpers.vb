@@ -12,12 +12,7 @@ Public Module TestDb
     End Sub
 
     Public Sub Execute(ByVal sql As String)
-        Using connection As New NpgsqlConnection(ConfigurationManager.ConnectionStrings("RadiologyDb").ConnectionString)
-            connection.Open()
-            Using command As New NpgsqlCommand(sql, connection)
-                command.ExecuteNonQuery()
-            End Using
-        End Using
+        Scalar(sql)
     End Sub
 
     Public Function Scalar(ByVal sql As String) As String

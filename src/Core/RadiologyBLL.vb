@@ -10,6 +10,12 @@ Namespace Cylaza.Mediware.CAS.Core
     Public Class RadiologyBLL
 
         ''' <summary>
+        ''' Each bill line (c) with its bill (b), patient (p), procedure (d) and result (r).
+        ''' </summary>
+        Private Const ResultJoins As String = " FROM bill_line c JOIN bill b ON b.bm_no = c.bm_no JOIN patient p ON p.pt_no = b.pt_no" &
+            " JOIN procedure d ON d.pd_code = c.pd_code JOIN rad_result r ON r.bmc_slno = c.bmc_slno AND r.bmc_cnt = c.bmc_cnt"
+
+        ''' <summary>
         ''' Days before today that the list starts from; 0 when the HoCode has no parameters.
         ''' </summary>
         Public Function GetRADBackdaysParameter(ByVal HoCode As String) As Integer
@@ -47,8 +53,7 @@ Namespace Cylaza.Mediware.CAS.Core
             Dim dateColumn As String = If(DateType = "E", "r.scan_entrydate", "b.bmd_date")
             Return Database.Query("SELECT c.bmc_slno, b.bm_no, b.bmd_date, r.src_radorderno, b.pt_no, p.ptc_name, d.pdc_desc, c.bmc_er, c.bmc_ipopind," &
                 " p.ptc_pttype, p.ptc_mlc, r.scan_printed, r.scan_checked, r.scan_entered, b.ip_no, c.bmc_mobileno" &
-                " FROM bill_line c JOIN bill b ON b.bm_no = c.bm_no JOIN patient p ON p.pt_no = b.pt_no" &
-                " JOIN procedure d ON d.pd_code = c.pd_code JOIN rad_result r ON r.bmc_slno = c.bmc_slno AND r.bmc_cnt = c.bmc_cnt" &
+                ResultJoins &
                 " WHERE b.ou_code = @outlet AND b.ho_code = @ho AND d.pg_code = ANY(@groups)" &
                 " AND " & dateColumn & " >= @from AND " & dateColumn & " < @to ORDER BY b.bmd_date, c.bmc_slno, c.bmc_cnt",
                 "outlet", OutletCode, "ho", HoCode, "groups", SplitQuotedList(PgCodeList), "from", FromDate.Date, "to", ToDate.Date.AddDays(1))
@@ -60,8 +65,7 @@ Namespace Cylaza.Mediware.CAS.Core
         Public Function GetResultForPrinting(ByVal BmcSlnoList As String) As DataTable
             Return Database.Query("SELECT b.bm_no, b.pt_no, p.ptc_name, c.bmc_slno, p.ptc_email, r.scan_no, r.scan_printed, r.scan_checked, r.tsc_pdcodesub," &
                 " c.pd_code, c.bmc_cnt, r.src_repstatus, d.pg_code, r.resulttest" &
-                " FROM bill_line c JOIN bill b ON b.bm_no = c.bm_no JOIN patient p ON p.pt_no = b.pt_no" &
-                " JOIN procedure d ON d.pd_code = c.pd_code JOIN rad_result r ON r.bmc_slno = c.bmc_slno AND r.bmc_cnt = c.bmc_cnt" &
+                ResultJoins &
                 " WHERE c.bmc_slno = ANY(@bills) ORDER BY b.bm_no, c.bmc_cnt",
                 "bills", SplitQuotedList(BmcSlnoList))
         End Function
