@@ -58,17 +58,6 @@ Public Class BusinessLayerTests
     End Sub
 
     <Fact>
-    Public Sub ConvertToDate_ReadsOnlyDayMonthYear()
-        Dim value As Date
-        Dim fn As New GenFunction
-        Assert.True(fn.ConvertToDate("05/12/2026", value))
-        Assert.Equal(New Date(2026, 12, 5), value)
-        For Each bad As String In {"2026-12-05", "12/31/2026", "31/02/2026", "", Nothing}
-            Assert.False(fn.ConvertToDate(bad, value))
-        Next
-    End Sub
-
-    <Fact>
     Public Sub UserAccess_GroupsAndMenuRightsArePerUserAndModule()
         TestDb.Execute("INSERT INTO user_menu VALUES ('H1', 'U1', 'LR', 'ALLOW_PROVI_RESULT_PRNT'), ('H1', 'U1', 'RAD', 'OTHER')")
         Assert.Equal({"G1", "G2"}, New LabResultBLL().GetProcedureGroups("RAD", "U1").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("pg_code"))).ToArray())

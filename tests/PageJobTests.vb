@@ -134,17 +134,22 @@ Public Class PageJobTests
     <Fact>
     Public Sub DuplicatePrint_ReprintsPrintedTestsWithoutChange()
         TestDb.Execute("UPDATE rad_result SET scan_printed = 'Y' WHERE bmc_slno = 'S1' AND bmc_cnt = 1")
+        TestDb.Execute("INSERT INTO user_menu VALUES ('H1', 'U1', 'LR', 'ALLOW_PROVI_RESULT_PRNT')")
         Dim browser As Browser = Browser.SignedIn()
         browser.PostBack("btnprinted")
         Assert.Contains("ShowError('Warning','Please select any result to print')", browser.Html)
         browser.SetField("hidPrint", "Printed")
         browser.PostBack("btnshow")
         Assert.Equal({"B1"}, browser.ListedBills())
+        browser.SetField("hidPrint", "All")
+        browser.PostBack("btnshow")
         browser.TickBill("B1")
         browser.PostBack("btnprinted")
         Assert.Contains("PrintPreview('RadiologyResultPrintPreview.aspx?Page=ResultPrint&PrintStat=D')", browser.Html)
         Assert.Equal("S1/1", Printed())
-        Assert.Contains("<td>S1</td><td>1</td><td>B1</td>", browser.OpenReport())
+        Dim report As String = browser.OpenReport()
+        Assert.Contains("<td>S1</td><td>1</td><td>B1</td>", report)
+        Assert.Contains("<td>S1</td><td>2</td><td>B1</td>", report)
     End Sub
 
     <Fact>
