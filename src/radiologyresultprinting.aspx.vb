@@ -743,7 +743,7 @@ Partial Class Radiology_ResultPrinting
                             td_HeadDate.Style.Add("font-size", "12px")
                             td_HeadDate.Style.Add("text-align", "left")
                             td_HeadDate.Style.Add("background-color", "#dddddd8f")
-                            Dim HeadInnerText As String = "<div style='float:left;'><b>Bill#  </b>" & dt.Rows(loop1).Item("BM_NO").ToString() & " <b>Patient ID </b>" & dt.Rows(loop1).Item("PT_NO").ToString() & " - </div><div style='max-width:150px;overflow:hidden;text-overflow:ellipsis;float:left;' >" & dt.Rows(loop1).Item("PTC_NAME").ToString() & "</div>"
+                            Dim HeadInnerText As String = "<div style='float:left;'><b>Bill#  </b>" & dt.Rows(loop1).Item("BM_NO").ToString() & " <b>Patient ID </b>" & dt.Rows(loop1).Item("PT_NO").ToString() & " - </div><div style='max-width:150px;overflow:hidden;text-overflow:ellipsis;float:left;' >" & HttpUtility.HtmlEncode(dt.Rows(loop1).Item("PTC_NAME").ToString()) & "</div>"
                             HeadInnerText = HeadInnerText & "<img src='Img/Mail.png' id='img_" & loop1 & "' data-ptno='" & dt.Rows(loop1).Item("PT_NO").ToString() & "'"
                             HeadInnerText = HeadInnerText & " data-bmcslno='" & dt.Rows(loop1).Item("BMC_SLNO").ToString() & "' "
                             HeadInnerText = HeadInnerText & "data-billno='" & dt.Rows(loop1).Item("BM_NO").ToString() & "' class='NewButton btnmain'  title='Mail result'"
@@ -1362,7 +1362,7 @@ Partial Class Radiology_ResultPrinting
             result = _radBLL.GetResultForPrinting("'" & hidBmcSlno.Value.Trim().Replace("'", "''") & "'")
 
             ' Only verified results are mailed.
-            If result.Select("[SCAN_CHECKED]='Y'").CopyToDataTable().Rows.Count > 0 Then
+            If result.Select("[SCAN_CHECKED]='Y'").Length > 0 Then
                 For Each dw As Object In result.Select("[SCAN_CHECKED]='Y'").CopyToDataTable().Rows
                     Dim dr As DataRow
                     dr = _dtAllTest.NewRow
@@ -1393,7 +1393,7 @@ Partial Class Radiology_ResultPrinting
             _htmlmsg.Append("<tr>")
             _htmlmsg.Append("<td style='width:20%' ><b>Patient Name:</b></td>")
             ' The confirmation shows the patient, ID, e-mail and bill from the first fetched row.
-            _htmlmsg.Append("<td style='width:70%'><b style='color: rgba(0, 54, 194, 0.89);'>" & result.Rows(0).Item("PTC_NAME") & "</b></td>")
+            _htmlmsg.Append("<td style='width:70%'><b style='color: rgba(0, 54, 194, 0.89);'>" & HttpUtility.HtmlEncode(result.Rows(0).Item("PTC_NAME").ToString()) & "</b></td>")
             _htmlmsg.Append("<td rowspan='3'><img src='img/email.png' style='  position: fixed;  margin-top: -44px;width:74px;margin-left: -52px;  border-radius: 72px;  border: 1px solid white;  box-shadow: -5px 5px 7px gray;'/></td>")
             _htmlmsg.Append("</tr>")
             _htmlmsg.Append("<tr>")
@@ -1402,7 +1402,7 @@ Partial Class Radiology_ResultPrinting
             _htmlmsg.Append("</tr>")
             _htmlmsg.Append("<tr>")
             _htmlmsg.Append("<td style='width:20%'><b>Email:</b></td>")
-            _htmlmsg.Append("<td style='width:70%'><b style='color: rgba(0, 54, 194, 0.89);'>" & result.Rows(0).Item("ptc_email") & "</b></td>")
+            _htmlmsg.Append("<td style='width:70%'><b style='color: rgba(0, 54, 194, 0.89);'>" & HttpUtility.HtmlEncode(result.Rows(0).Item("ptc_email").ToString()) & "</b></td>")
             _htmlmsg.Append("</tr>")
             _htmlmsg.Append("<tr>")
             _htmlmsg.Append("<td style='width:20%'><b>Bill#:</b></td>")

@@ -65,9 +65,11 @@ Public Class PageJobTests
 
     <Fact>
     Public Sub TickBill_DrawsItsTestsByVerificationAndMenuRight()
+        TestDb.Execute("UPDATE patient SET ptc_name = 'Asha <Rao>' WHERE pt_no = 'PT1'")
         Dim browser As Browser = Browser.SignedIn()
         browser.TickBill("B1")
         Assert.Contains("<b>Bill#  </b>B1 <b>Patient ID </b>PT1", browser.Html)
+        Assert.Contains("float:left;' >Asha &lt;Rao&gt;</div>", browser.Html)
         Assert.Contains(">CT Head Plain</div>", browser.Html)
         Assert.DoesNotContain("Chest PA View", browser.Html)
         Assert.Matches("data-bmcslno='S1' [^>]*display:block;", browser.Html)
@@ -154,12 +156,13 @@ Public Class PageJobTests
 
     <Fact>
     Public Sub Mail_ConfirmsThePatientAndHandsOnTheBillsVerifiedTests()
+        TestDb.Execute("UPDATE patient SET ptc_name = 'Asha <Rao>', ptc_email = 'asha&rao@example.com' WHERE pt_no = 'PT1'")
         Dim browser As Browser = Browser.SignedIn()
         browser.TickBill("B1")
         browser.SetField("hidBmcSlno", "S1")
         browser.PostBack("btnMailSend")
         Assert.Contains("OpenMailDialog();", browser.Html)
-        For Each shown As String In {"Asha Rao", "PT1", "asha@example.com", "B1"}
+        For Each shown As String In {"Asha &lt;Rao&gt;", "PT1", "asha&amp;rao@example.com", "B1"}
             Assert.Contains("<b style='color: rgba(0, 54, 194, 0.89);'>" & shown & "</b>", browser.Html)
         Next
         Dim report As String = browser.Send("/Radiology/RadiologyResultPrintPreview.aspx?Page=ResultMail", Nothing)
