@@ -329,12 +329,12 @@ Partial Class Radiology_ResultPrinting
                 Dim opbills As Integer = PageData.CopyToDataTable().Select("[bmc_ipopind]='OP'").Count
                 Dim ipbills As Integer = PageData.CopyToDataTable().Select("[bmc_ipopind]='IP'").Count
                 Dim MLC As Integer = PageData.CopyToDataTable().Select("[PTC_MLC]='Y' ").Count
-                Dim earlycount As Integer = PageData.CopyToDataTable().Select("[BMC_ER]='Y' ").Count
+                Dim emergencycount As Integer = PageData.CopyToDataTable().Select("[BMC_ER]='Y' ").Count
                 Dim VVIP As Integer = 0
                 Dim VIP As Integer = 0
                 VVIP = PageData.CopyToDataTable().Select("[PTC_PTTYPE]='VV'").Count
                 VIP = PageData.CopyToDataTable().Select("[PTC_PTTYPE] = 'VI' ").Count
-                SpnEmerg.InnerText = earlycount.ToString()
+                SpnEmerg.InnerText = emergencycount.ToString()
                 spnip.InnerText = ipbills.ToString()
                 spnopcount.InnerText = opbills.ToString()
                 spnmlc.InnerText = MLC.ToString()
@@ -651,20 +651,20 @@ Partial Class Radiology_ResultPrinting
     Private Sub DrawTest(ByVal DtData As DataTable)
         Dim dataVerification As Boolean
         Dim Verifcheck As Boolean
-        Dim tblResStn As New HtmlGenericControl("table")
+        Dim tblMasterItems As New HtmlGenericControl("table")
         plhtests.Controls.Clear()
-        tblResStn.Attributes.Item("cellpadding") = "0"
-        tblResStn.Attributes.Item("cellspacing") = "0"
-        tblResStn.Attributes.Add("class", "CommonTable")
-        tblResStn.ID = "tblMasterItems"
-        tblResStn.Style.Add("margin-bottom", "25px")
-        tblResStn.Style.Add("margin-top", "0px")
-        tblResStn.Style.Add("line-height", "15px")
-        tblResStn.Style.Add("cursor", "pointer")
+        tblMasterItems.Attributes.Item("cellpadding") = "0"
+        tblMasterItems.Attributes.Item("cellspacing") = "0"
+        tblMasterItems.Attributes.Add("class", "CommonTable")
+        tblMasterItems.ID = "tblMasterItems"
+        tblMasterItems.Style.Add("margin-bottom", "25px")
+        tblMasterItems.Style.Add("margin-top", "0px")
+        tblMasterItems.Style.Add("line-height", "15px")
+        tblMasterItems.Style.Add("cursor", "pointer")
 
-        tblResStn.Style.Add("text-align", "left")
-        tblResStn.Style.Add("width", "100%")
-        tblResStn.Style.Add("padding", "0px")
+        tblMasterItems.Style.Add("text-align", "left")
+        tblMasterItems.Style.Add("width", "100%")
+        tblMasterItems.Style.Add("padding", "0px")
         Dim thead As New HtmlGenericControl("thead")
         Dim tr As New HtmlGenericControl("tr")
         tr.Style.Add("background-color", "#e3e2e2")
@@ -693,15 +693,15 @@ Partial Class Radiology_ResultPrinting
         tr.Controls.Add(td_date_head_repstatus)
 
         thead.Controls.Add(tr)
-        tblResStn.Controls.Add(thead)
+        tblMasterItems.Controls.Add(thead)
         dataVerification = False
         Verifcheck = False
         Dim TotalCount As Integer = 0
         Dim _dtuser As New DataTable
-        Dim _radBLL As New MenuBLL
+        Dim _menuBLL As New MenuBLL
         Dim strModuleCode As String = "LR"
         ' Menu rights are read for the "LR" module for the current user.
-        _dtuser = _radBLL.GetUserMenuData(Session("HoCode"), Session("UserCode"), Session("UserName"), strModuleCode, "S", "")
+        _dtuser = _menuBLL.GetUserMenuData(Session("HoCode"), Session("UserCode"), Session("UserName"), strModuleCode, "S", "")
         If Not IsNothing(_dtuser) Then
             If IsNothing(_dtuser) = False Then
                 If _dtuser.Rows.Count > 0 Then
@@ -768,7 +768,7 @@ Partial Class Radiology_ResultPrinting
                             hidHeadPtName.Value = dt.Rows(loop1).Item("PTC_NAME").ToString()
                             td_date_head_empty.Controls.Add(hidHeadPtName)
                             tr_HeadDate.Controls.Add(td_date_head_empty)
-                            tblResStn.Controls.Add(tr_HeadDate)
+                            tblMasterItems.Controls.Add(tr_HeadDate)
 
                             Dim _Veri As String = ""
                             ' The print filter decides which SCAN_PRINTED values are listed under
@@ -787,7 +787,7 @@ Partial Class Radiology_ResultPrinting
                             Else
                                 data = DtData.Select("[BM_NO]='" & dt.Rows(loop1).Item("BM_NO").ToString() & "' AND [SCAN_PRINTED] IN ('N','Y','B')")
                             End If
-                            Dim Iscontainspending As Integer = 0
+                            Dim verifiedCount As Integer = 0
                             If Not IsNothing(data) Then
                                 For Each dw As DataRow In data
                                     ' Provisional results are left out of the table entirely
@@ -805,29 +805,29 @@ Partial Class Radiology_ResultPrinting
                                         Dim td_chks As New HtmlGenericControl("td")
 
                                         td_cycle_head_date.Style.Add("width", "4%")
-                                        Dim exampleCheck As HtmlInputCheckBox = New HtmlInputCheckBox()
+                                        Dim chkTest As HtmlInputCheckBox = New HtmlInputCheckBox()
                                         ' Control IDs combine the running test number with the
                                         ' header row index. For example, chkTest_4_1 is the fourth
                                         ' drawn test, shown under the second bill header. The
                                         ' preview, print, reprint and delivery handlers rebuild
                                         ' exactly these names, so the pattern must stay in step
                                         ' with them.
-                                        exampleCheck.ID = "chkTest_" & counter & "_" & loop1
+                                        chkTest.ID = "chkTest_" & counter & "_" & loop1
 
                                         ' Only verified ('Y') or provisional ('P') results can be
                                         ' selected, and they start checked. Anything else is shown
                                         ' disabled and unchecked. Each drawn row also registers
                                         ' one script that enables or disables the select-all box.
                                         If dw("SCAN_CHECKED") <> "Y" AndAlso dw("SCAN_CHECKED") <> "P" Then
-                                            exampleCheck.Disabled = True
-                                            exampleCheck.Checked = False
+                                            chkTest.Disabled = True
+                                            chkTest.Checked = False
                                             _genFn.RunScript(Me, "$('input[id*=chkAllTest][type = checkbox]').attr('disabled',true);", False)
                                         Else
-                                            exampleCheck.Disabled = False
-                                            exampleCheck.Checked = True
+                                            chkTest.Disabled = False
+                                            chkTest.Checked = True
                                             _genFn.RunScript(Me, "$('input[id*=chkAllTest][type = checkbox]').removeAttr('disabled');", False)
                                         End If
-                                        td_chks.Controls.Add(exampleCheck)
+                                        td_chks.Controls.Add(chkTest)
                                         Dim hidScanNo As HtmlInputHidden = New HtmlInputHidden()
                                         hidScanNo.ID = "hidScanNo_" & counter & "_" & loop1
                                         hidScanNo.Value = dw("SCAN_NO").ToString()
@@ -900,7 +900,7 @@ Partial Class Radiology_ResultPrinting
                                                 ' This counts verified results under the current
                                                 ' header. When a header has none, its mail icon is
                                                 ' hidden after the loop.
-                                                Iscontainspending = Iscontainspending + 1
+                                                verifiedCount = verifiedCount + 1
                                             Case "N"
                                                 repstatus = "No"
                                             Case "P"
@@ -909,12 +909,12 @@ Partial Class Radiology_ResultPrinting
                                         td_RepStatus.InnerText = repstatus.ToString()
                                         tr_left_det.Controls.Add(td_RepStatus)
 
-                                        tblResStn.Controls.Add(tr_left_det)
+                                        tblMasterItems.Controls.Add(tr_left_det)
                                         counter = counter + 1
                                     End If
 
                                 Next
-                                If Iscontainspending <= 0 Then
+                                If verifiedCount <= 0 Then
                                     _genFn.RunScript(Me, "$('#img_" & loop1 & "').hide();", True)
                                 End If
                             End If
@@ -929,13 +929,13 @@ Partial Class Radiology_ResultPrinting
 
                 End If
 
-                plhtests.Controls.Add(tblResStn)
+                plhtests.Controls.Add(tblMasterItems)
             Else
                 ' With no rows, only the header is shown and the select-all box is unchecked.
                 ChkAllVerification.Checked = False
 
                 plhtests.Controls.Clear()
-                plhtests.Controls.Add(tblResStn)
+                plhtests.Controls.Add(tblMasterItems)
 
             End If
         End If
@@ -943,11 +943,11 @@ Partial Class Radiology_ResultPrinting
 
     Protected Sub btnpreview_ServerClick(sender As Object, e As EventArgs) Handles btnpreview.ServerClick
         Try
-            Dim _dtAllTest As DataTable
+            Dim _dtHeader As DataTable
             Try
 
-                Dim Testsgntur As HtmlGenericControl
-                Testsgntur = plhtests.FindControl("tblMasterItems")
+                Dim tblMasterItems As HtmlGenericControl
+                tblMasterItems = plhtests.FindControl("tblMasterItems")
                 Dim _dtPrintTest As New DataTable
                 _dtPrintTest.Columns.Add("BmcSlno")
                 _dtPrintTest.Columns.Add("BmcCnt")
@@ -957,31 +957,31 @@ Partial Class Radiology_ResultPrinting
                 _dtPrintTest.Columns.Add("REPTYPE")
                 _dtPrintTest.Columns.Add("PGCODE")
                 Dim dr As DataRow
-                _dtAllTest = CType(Me.ViewState("HeaderTable"), DataTable)
-                If IsNothing(_dtAllTest) Then
+                _dtHeader = CType(Me.ViewState("HeaderTable"), DataTable)
+                If IsNothing(_dtHeader) Then
                     _genFn.RunScript(Me, "ShowError('Warning','No data selected for print');", True)
                     _genFn.RunScript(Me, "$('#ContentPlaceHolder1_RptDetails_chkAll').show();", True)
                     Exit Sub
                 End If
                 Dim total As Double = Val(ViewState("TotalCount"))
-                For i As Integer = 0 To _dtAllTest.Rows.Count - 1
+                For i As Integer = 0 To _dtHeader.Rows.Count - 1
                     For j As Integer = 1 To CInt(total)
-                        Dim exampleCheck As HtmlInputCheckBox = New HtmlInputCheckBox()
-                        exampleCheck = Testsgntur.FindControl("chkTest_" & j & "_" & i)
+                        Dim chkTest As HtmlInputCheckBox = New HtmlInputCheckBox()
+                        chkTest = tblMasterItems.FindControl("chkTest_" & j & "_" & i)
 
                         Dim hidResStat As HtmlInputHidden = New HtmlInputHidden()
-                        hidResStat = Testsgntur.FindControl("hidresstat_" & j & "_" & i)
-                        If Not IsNothing(exampleCheck) Then
-                            If exampleCheck.Checked Then
+                        hidResStat = tblMasterItems.FindControl("hidresstat_" & j & "_" & i)
+                        If Not IsNothing(chkTest) Then
+                            If chkTest.Checked Then
 
                                 dr = _dtPrintTest.NewRow
-                                dr("BmcSlno") = CType(Testsgntur.FindControl("hidbmcslno_" & j & "_" & i), HtmlInputHidden).Value
-                                dr("BmcCnt") = CType(Testsgntur.FindControl("hidbmccnt_" & j & "_" & i), HtmlInputHidden).Value
-                                dr("BmNo") = CType(Testsgntur.FindControl("hidbmno_" & j & "_" & i), HtmlInputHidden).Value
-                                dr("PdCode") = CType(Testsgntur.FindControl("hidpdcode_" & j & "_" & i), HtmlInputHidden).Value
-                                dr("PdSubCode") = CType(Testsgntur.FindControl("hidpdsubcode_" & j & "_" & i), HtmlInputHidden).Value
+                                dr("BmcSlno") = CType(tblMasterItems.FindControl("hidbmcslno_" & j & "_" & i), HtmlInputHidden).Value
+                                dr("BmcCnt") = CType(tblMasterItems.FindControl("hidbmccnt_" & j & "_" & i), HtmlInputHidden).Value
+                                dr("BmNo") = CType(tblMasterItems.FindControl("hidbmno_" & j & "_" & i), HtmlInputHidden).Value
+                                dr("PdCode") = CType(tblMasterItems.FindControl("hidpdcode_" & j & "_" & i), HtmlInputHidden).Value
+                                dr("PdSubCode") = CType(tblMasterItems.FindControl("hidpdsubcode_" & j & "_" & i), HtmlInputHidden).Value
                                 dr("REPTYPE") = "R"
-                                dr("PGCODE") = CType(Testsgntur.FindControl("hidpgcode_" & j & "_" & i), HtmlInputHidden).Value
+                                dr("PGCODE") = CType(tblMasterItems.FindControl("hidpgcode_" & j & "_" & i), HtmlInputHidden).Value
                                 _dtPrintTest.Rows.Add(dr)
 
                             End If
@@ -1033,29 +1033,29 @@ Partial Class Radiology_ResultPrinting
             Dim _RadBLL As New RadiologyBLL
             Dim _dtdelv As New List(Of RadiologyResultDeliveryDTO)
             Dim _boolDelv As Boolean = False
-            Dim Testsgntur As HtmlGenericControl
-            Testsgntur = plhtests.FindControl("tblMasterItems")
-            Dim _dtAllTest As DataTable
-            _dtAllTest = CType(Me.ViewState("HeaderTable"), DataTable)
-            If IsNothing(_dtAllTest) Then
+            Dim tblMasterItems As HtmlGenericControl
+            tblMasterItems = plhtests.FindControl("tblMasterItems")
+            Dim _dtHeader As DataTable
+            _dtHeader = CType(Me.ViewState("HeaderTable"), DataTable)
+            If IsNothing(_dtHeader) Then
                 _genFn.RunScript(Me, "ShowError('Warning','No data selected for print');", True)
                 _genFn.RunScript(Me, "$('#ContentPlaceHolder1_RptDetails_chkAll').show();", True)
                 Exit Sub
             End If
             Dim total As Double = Val(ViewState("TotalCount"))
-            For i As Integer = 0 To _dtAllTest.Rows.Count - 1
+            For i As Integer = 0 To _dtHeader.Rows.Count - 1
                 For j As Integer = 1 To CInt(total)
-                    Dim exampleCheck As HtmlInputCheckBox = New HtmlInputCheckBox()
-                    exampleCheck = Testsgntur.FindControl("chkTest_" & j & "_" & i)
+                    Dim chkTest As HtmlInputCheckBox = New HtmlInputCheckBox()
+                    chkTest = tblMasterItems.FindControl("chkTest_" & j & "_" & i)
 
                     Dim hidResStat As HtmlInputHidden = New HtmlInputHidden()
-                    hidResStat = Testsgntur.FindControl("hidresstat_" & j & "_" & i)
-                    If Not IsNothing(exampleCheck) Then
-                        If exampleCheck.Checked Then
+                    hidResStat = tblMasterItems.FindControl("hidresstat_" & j & "_" & i)
+                    If Not IsNothing(chkTest) Then
+                        If chkTest.Checked Then
                             Dim _dto As New RadiologyResultDeliveryDTO
-                            _dto.BmcSlno = CType(Testsgntur.FindControl("hidbmcslno_" & j & "_" & i), HtmlInputHidden).Value
-                            _dto.BmcCnt = CType(Testsgntur.FindControl("hidbmccnt_" & j & "_" & i), HtmlInputHidden).Value
-                            _dto.PdCode = CType(Testsgntur.FindControl("hidpdcode_" & j & "_" & i), HtmlInputHidden).Value
+                            _dto.BmcSlno = CType(tblMasterItems.FindControl("hidbmcslno_" & j & "_" & i), HtmlInputHidden).Value
+                            _dto.BmcCnt = CType(tblMasterItems.FindControl("hidbmccnt_" & j & "_" & i), HtmlInputHidden).Value
+                            _dto.PdCode = CType(tblMasterItems.FindControl("hidpdcode_" & j & "_" & i), HtmlInputHidden).Value
                             _dto.UsCode = Session("UserCode")
                             _dto.ApplayAllBills = "N"
                             _dto.DeliverdTo = txtDeliveredTo.Value.Trim()
@@ -1098,10 +1098,10 @@ Partial Class Radiology_ResultPrinting
             Dim Success As Boolean = False
             Dim _radBLL As New RadiologyBLL
             Dim _dtPrinted As New List(Of RadiolyPrintStatusDTO)
-            Dim Testsgntur As HtmlGenericControl
-            Testsgntur = plhtests.FindControl("tblMasterItems")
+            Dim tblMasterItems As HtmlGenericControl
+            tblMasterItems = plhtests.FindControl("tblMasterItems")
             Dim dr As DataRow
-            Dim _dtAllTest As DataTable
+            Dim _dtHeader As DataTable
             'For Printing
             Dim dtPrint As New DataTable
             dtPrint.Columns.Add("BmcSlno")
@@ -1111,34 +1111,34 @@ Partial Class Radiology_ResultPrinting
             dtPrint.Columns.Add("PdSubCode")
             dtPrint.Columns.Add("REPTYPE")
             dtPrint.Columns.Add("PGCODE")
-            _dtAllTest = CType(Me.ViewState("HeaderTable"), DataTable)
-            If IsNothing(_dtAllTest) Then
+            _dtHeader = CType(Me.ViewState("HeaderTable"), DataTable)
+            If IsNothing(_dtHeader) Then
                 _genFn.RunScript(Me, "ShowError('Warning','No data selected for print');", True)
                 _genFn.RunScript(Me, "$('#ContentPlaceHolder1_RptDetails_chkAll').show();", True)
                 Exit Sub
             End If
             Dim total As Double = Val(ViewState("TotalCount"))
-            For i As Integer = 0 To _dtAllTest.Rows.Count - 1
+            For i As Integer = 0 To _dtHeader.Rows.Count - 1
                 For j As Integer = 1 To CInt(total)
-                    Dim exampleCheck As HtmlInputCheckBox = New HtmlInputCheckBox()
-                    exampleCheck = Testsgntur.FindControl("chkTest_" & j & "_" & i)
+                    Dim chkTest As HtmlInputCheckBox = New HtmlInputCheckBox()
+                    chkTest = tblMasterItems.FindControl("chkTest_" & j & "_" & i)
 
                     Dim hidResStat As HtmlInputHidden = New HtmlInputHidden()
-                    hidResStat = Testsgntur.FindControl("hidresstat_" & j & "_" & i)
-                    If Not IsNothing(exampleCheck) Then
-                        If exampleCheck.Checked Then
+                    hidResStat = tblMasterItems.FindControl("hidresstat_" & j & "_" & i)
+                    If Not IsNothing(chkTest) Then
+                        If chkTest.Checked Then
                             Dim _dto As New RadiolyPrintStatusDTO
-                            _dto.ScanNo = CType(Testsgntur.FindControl("hidScanNo_" & j & "_" & i), HtmlInputHidden).Value
+                            _dto.ScanNo = CType(tblMasterItems.FindControl("hidScanNo_" & j & "_" & i), HtmlInputHidden).Value
                             _dtPrinted.Add(_dto)
                             'For Printing
                             dr = dtPrint.NewRow
-                            dr("BmcSlno") = CType(Testsgntur.FindControl("hidbmcslno_" & j & "_" & i), HtmlInputHidden).Value
-                            dr("BmcCnt") = CType(Testsgntur.FindControl("hidbmccnt_" & j & "_" & i), HtmlInputHidden).Value
-                            dr("BmNo") = CType(Testsgntur.FindControl("hidbmno_" & j & "_" & i), HtmlInputHidden).Value
-                            dr("PdCode") = CType(Testsgntur.FindControl("hidpdcode_" & j & "_" & i), HtmlInputHidden).Value
-                            dr("PdSubCode") = CType(Testsgntur.FindControl("hidpdsubcode_" & j & "_" & i), HtmlInputHidden).Value
+                            dr("BmcSlno") = CType(tblMasterItems.FindControl("hidbmcslno_" & j & "_" & i), HtmlInputHidden).Value
+                            dr("BmcCnt") = CType(tblMasterItems.FindControl("hidbmccnt_" & j & "_" & i), HtmlInputHidden).Value
+                            dr("BmNo") = CType(tblMasterItems.FindControl("hidbmno_" & j & "_" & i), HtmlInputHidden).Value
+                            dr("PdCode") = CType(tblMasterItems.FindControl("hidpdcode_" & j & "_" & i), HtmlInputHidden).Value
+                            dr("PdSubCode") = CType(tblMasterItems.FindControl("hidpdsubcode_" & j & "_" & i), HtmlInputHidden).Value
                             dr("REPTYPE") = "R"
-                            dr("PGCODE") = CType(Testsgntur.FindControl("hidpgcode_" & j & "_" & i), HtmlInputHidden).Value
+                            dr("PGCODE") = CType(tblMasterItems.FindControl("hidpgcode_" & j & "_" & i), HtmlInputHidden).Value
                             dtPrint.Rows.Add(dr)
                         End If
                     End If
@@ -1176,10 +1176,10 @@ Partial Class Radiology_ResultPrinting
     End Sub
     Protected Sub btnprinted_ServerClick(ByVal sender As Object, ByVal e As EventArgs) Handles btnprinted.ServerClick
 
-        Dim Testsgntur As HtmlGenericControl
-        Testsgntur = plhtests.FindControl("tblMasterItems")
+        Dim tblMasterItems As HtmlGenericControl
+        tblMasterItems = plhtests.FindControl("tblMasterItems")
         Dim dr As DataRow
-        Dim _dtAllTest As DataTable
+        Dim _dtHeader As DataTable
         'For Printing
         Dim dtPrint As New DataTable
         dtPrint.Columns.Add("BmcSlno")
@@ -1189,31 +1189,31 @@ Partial Class Radiology_ResultPrinting
         dtPrint.Columns.Add("PdSubCode")
         dtPrint.Columns.Add("REPTYPE")
         dtPrint.Columns.Add("PGCODE")
-        _dtAllTest = CType(Me.ViewState("HeaderTable"), DataTable)
-        If IsNothing(_dtAllTest) Then
+        _dtHeader = CType(Me.ViewState("HeaderTable"), DataTable)
+        If IsNothing(_dtHeader) Then
             _genFn.RunScript(Me, "ShowError('Warning','Please select any result to print');", False)
             Exit Sub
         End If
         Dim total As Double = Val(ViewState("TotalCount"))
-        For i As Integer = 0 To _dtAllTest.Rows.Count - 1
+        For i As Integer = 0 To _dtHeader.Rows.Count - 1
             For j As Integer = 1 To CInt(total)
-                Dim exampleCheck As HtmlInputCheckBox = New HtmlInputCheckBox()
-                exampleCheck = Testsgntur.FindControl("chkTest_" & j & "_" & i)
+                Dim chkTest As HtmlInputCheckBox = New HtmlInputCheckBox()
+                chkTest = tblMasterItems.FindControl("chkTest_" & j & "_" & i)
 
                 Dim hidResStat As HtmlInputHidden = New HtmlInputHidden()
-                hidResStat = Testsgntur.FindControl("hidresstat_" & j & "_" & i)
-                If Not IsNothing(exampleCheck) Then
-                    If exampleCheck.Checked Then
+                hidResStat = tblMasterItems.FindControl("hidresstat_" & j & "_" & i)
+                If Not IsNothing(chkTest) Then
+                    If chkTest.Checked Then
 
                         'For Printing
                         dr = dtPrint.NewRow
-                        dr("BmcSlno") = CType(Testsgntur.FindControl("hidbmcslno_" & j & "_" & i), HtmlInputHidden).Value
-                        dr("BmcCnt") = CType(Testsgntur.FindControl("hidbmccnt_" & j & "_" & i), HtmlInputHidden).Value
-                        dr("BmNo") = CType(Testsgntur.FindControl("hidbmno_" & j & "_" & i), HtmlInputHidden).Value
-                        dr("PdCode") = CType(Testsgntur.FindControl("hidpdcode_" & j & "_" & i), HtmlInputHidden).Value
-                        dr("PdSubCode") = CType(Testsgntur.FindControl("hidpdsubcode_" & j & "_" & i), HtmlInputHidden).Value
+                        dr("BmcSlno") = CType(tblMasterItems.FindControl("hidbmcslno_" & j & "_" & i), HtmlInputHidden).Value
+                        dr("BmcCnt") = CType(tblMasterItems.FindControl("hidbmccnt_" & j & "_" & i), HtmlInputHidden).Value
+                        dr("BmNo") = CType(tblMasterItems.FindControl("hidbmno_" & j & "_" & i), HtmlInputHidden).Value
+                        dr("PdCode") = CType(tblMasterItems.FindControl("hidpdcode_" & j & "_" & i), HtmlInputHidden).Value
+                        dr("PdSubCode") = CType(tblMasterItems.FindControl("hidpdsubcode_" & j & "_" & i), HtmlInputHidden).Value
                         dr("REPTYPE") = "R"
-                        dr("PGCODE") = CType(Testsgntur.FindControl("hidpgcode_" & j & "_" & i), HtmlInputHidden).Value
+                        dr("PGCODE") = CType(tblMasterItems.FindControl("hidpgcode_" & j & "_" & i), HtmlInputHidden).Value
                         dtPrint.Rows.Add(dr)
                     End If
                 End If
@@ -1263,20 +1263,20 @@ Partial Class Radiology_ResultPrinting
             ' With "Y", the delivery dialog opens instead of printing. Printing then happens from
             ' btnSaveResultDelivery after the delivery is saved.
             If hidDelvStatus.Value = "Y" Then
-                Dim _dtAllTest As DataTable
-                _dtAllTest = CType(Me.ViewState("HeaderTable"), DataTable)
-                If IsNothing(_dtAllTest) Then
+                Dim _dtHeader As DataTable
+                _dtHeader = CType(Me.ViewState("HeaderTable"), DataTable)
+                If IsNothing(_dtHeader) Then
                     _genFn.RunScript(Me, "ShowError('Warning','No data selected for print');", True)
                     _genFn.RunScript(Me, "$('#ContentPlaceHolder1_RptDetails_chkAll').show();", True)
                     Exit Sub
                 End If
-                Dim Testsgntur As HtmlGenericControl
-                Testsgntur = plhtests.FindControl("tblMasterItems")
+                Dim tblMasterItems As HtmlGenericControl
+                tblMasterItems = plhtests.FindControl("tblMasterItems")
                 ' The dialog shows only the first bill header's patient and bill (suffix _0), even
                 ' when several bills are listed. An empty patient number shows as "--".
-                lblPtNo.InnerText = If(DirectCast(Testsgntur.FindControl("hiPtNo_0"), HtmlInputHidden).Value.Trim().Length > 0, DirectCast(Testsgntur.FindControl("hiPtNo_0"), HtmlInputHidden).Value.Trim(), "--")
-                lblPtName.InnerText = DirectCast(Testsgntur.FindControl("hidPtName_0"), HtmlInputHidden).Value
-                lblBillNo.InnerText = DirectCast(Testsgntur.FindControl("hidBmNoD_0"), HtmlInputHidden).Value
+                lblPtNo.InnerText = If(DirectCast(tblMasterItems.FindControl("hiPtNo_0"), HtmlInputHidden).Value.Trim().Length > 0, DirectCast(tblMasterItems.FindControl("hiPtNo_0"), HtmlInputHidden).Value.Trim(), "--")
+                lblPtName.InnerText = DirectCast(tblMasterItems.FindControl("hidPtName_0"), HtmlInputHidden).Value
+                lblBillNo.InnerText = DirectCast(tblMasterItems.FindControl("hidBmNoD_0"), HtmlInputHidden).Value
                 lblDeliverdBy.InnerText = Session("UserName")
                 _genFn.RunScript(Me, "SetDialog();", True)
             Else
@@ -1293,25 +1293,25 @@ Partial Class Radiology_ResultPrinting
     ''' and a valid address is shown only when ChkStatus is "Y".
     ''' </summary>
     Public Function emailValid(email As Object, ChkStatus As Char) As String
-        Dim stylConold As String
+        Dim displayStyle As String
         If (IsDBNull(email) = True) Then
-            stylConold = "display:none;"
+            displayStyle = "display:none;"
         Else
             If (Me.IsValidEmailFormat(email)) Then
 
                 If (ChkStatus = "Y") Then
-                    stylConold = "display:block;"
+                    displayStyle = "display:block;"
                 Else
-                    stylConold = "display:none;"
+                    displayStyle = "display:none;"
 
                 End If
             Else
-                stylConold = "display:none;"
+                displayStyle = "display:none;"
             End If
 
         End If
 
-        Return stylConold
+        Return displayStyle
     End Function
 
     Public Function IsValidEmailFormat(ByVal emailAddress As String) As Boolean
