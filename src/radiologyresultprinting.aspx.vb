@@ -29,12 +29,11 @@ Partial Class Radiology_ResultPrinting
             txtFdate.Value = Now.Date.AddDays(AppvBackdays).ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
 
             'Check Session("Outletcode") has value 
-            Dim _radParaMaster As New RadiologyParameterDTO
+            Dim _radParaMaster As RadiologyParameterDTO
             ' LoadData calls ToString on OutletCode, so it is filled from HoCode when the session
             ' lacks it.
             If (IsNothing(Session("OutletCode")) = True) Then
-                Dim _radBLLForOutletCode As New RadiologyBLL
-                Session("OutletCode") = _radBLLForOutletCode.GetRadiooutlet(Session("HoCode"))
+                Session("OutletCode") = _radBLL.GetRadiooutlet(Session("HoCode"))
             End If
 
             'get delivery status
@@ -100,16 +99,13 @@ Partial Class Radiology_ResultPrinting
     End Sub
     Private Sub LoadData(ByVal FromDate As Date, ByVal ToDate As Date, Optional ByVal Type As String = "", Optional ByVal Priority As String = "", Optional ByVal Print As String = "", Optional ByVal Verification As String = "", Optional ByVal Pattype As String = "", Optional ByVal Hos As String = "", Optional ByVal Pgcode As String = "", Optional ByVal sAdvSearch As String = "", Optional ByVal DateType As String = "")
         'Page Group Code
-        Dim sPgCode As Char() = Nothing
-        Dim PageGroup As DataRow()
         ' The caller's list ends with a comma, which is stripped here; for example, "'A','B',"
         ' becomes "'A','B'".
         If Pgcode <> "" Then
-            sPgCode = New Char(0) {","}
-            Pgcode = Pgcode.TrimEnd(sPgCode)
+            Pgcode = Pgcode.TrimEnd(","c)
         End If
 
-        Dim _dtPage As New DataTable
+        Dim _dtPage As DataTable
         Dim _radBLL As New RadiologyBLL
         _dtPage = _radBLL.GetResultPrint(Session("OutletCode").ToString(), Pgcode, FromDate, ToDate, Session("HoCode"), DateType)
         Dim Filter As String = ""
@@ -316,11 +312,8 @@ Partial Class Radiology_ResultPrinting
             If PageData.Count > 0 Then
                 RptDetails.DataSource = PageData.CopyToDataTable()
                 RptDetails.DataBind()
-                Dim _dtEp As New DataTable
-                DrawTest(_dtEp)
-                Dim _radParaMaster As New RadiologyParameterDTO
-                Dim _radParaBLL As New RadiologyBLL
-                _radParaMaster = _radParaBLL.GetRadiologyParaMeterSettings(Session("HoCode"), Session("OutletCode"))
+                DrawTest(New DataTable)
+                Dim _radParaMaster As RadiologyParameterDTO = _radBLL.GetRadiologyParaMeterSettings(Session("HoCode"), Session("OutletCode"))
                 ' When order acceptance is not required before result entry, the .OrdrActnce
                 ' elements are hidden.
                 If _radParaMaster.orderAcceptenceRequResultEntry = "N" Then
@@ -330,10 +323,8 @@ Partial Class Radiology_ResultPrinting
                 Dim ipbills As Integer = PageData.CopyToDataTable().Select("[bmc_ipopind]='IP'").Count
                 Dim MLC As Integer = PageData.CopyToDataTable().Select("[PTC_MLC]='Y' ").Count
                 Dim emergencycount As Integer = PageData.CopyToDataTable().Select("[BMC_ER]='Y' ").Count
-                Dim VVIP As Integer = 0
-                Dim VIP As Integer = 0
-                VVIP = PageData.CopyToDataTable().Select("[PTC_PTTYPE]='VV'").Count
-                VIP = PageData.CopyToDataTable().Select("[PTC_PTTYPE] = 'VI' ").Count
+                Dim VVIP As Integer = PageData.CopyToDataTable().Select("[PTC_PTTYPE]='VV'").Count
+                Dim VIP As Integer = PageData.CopyToDataTable().Select("[PTC_PTTYPE] = 'VI' ").Count
                 SpnEmerg.InnerText = emergencycount.ToString()
                 spnip.InnerText = ipbills.ToString()
                 spnopcount.InnerText = opbills.ToString()
@@ -353,8 +344,7 @@ Partial Class Radiology_ResultPrinting
                 VIPCount.InnerText = 0
                 SpnEmerg.InnerText = 0
                 plhtests.Controls.Clear()
-                Dim _dtEp As New DataTable
-                DrawTest(_dtEp)
+                DrawTest(New DataTable)
                 ' Clearing the selected bills makes later requests draw an empty test table.
                 hidBillslno.Value = ""
             End If
@@ -362,7 +352,6 @@ Partial Class Radiology_ResultPrinting
             ' branches.
             Dim opcount As Integer = _dtPage.Select("[bmc_ipopind]='OP'").Count
             Dim ipcount As Integer = _dtPage.Select("[bmc_ipopind]='IP'").Count
-            Dim filteredcount As Integer = opcount + ipcount
             divopbills.InnerText = opcount
             divipbills.InnerText = ipcount
 
@@ -373,20 +362,15 @@ Partial Class Radiology_ResultPrinting
         _genFn.RunScript(Me, "SetColor();", False)
     End Sub
     Public Sub FillProcedures()
-        Dim _dtPage As New DataTable
+        Dim _dtPage As DataTable
         Dim _divbodyStr As String = ""
-        Dim selected As String = ""
         Dim activated As String = ""
         Dim selectstatus As String = ""
-        Dim _Pgcode As String = ""
-        Dim _Fpgcode As String = ""
-        _dtPage.Clear()
         Dim count As Integer = 0
         Dim _LabBLL As New LabResultBLL
         Dim uscode As String = Session("UserCode")
         _dtPage = _LabBLL.GetProcedureGroups(Request("Module"), uscode)
         Dim srno As DataRow
-        _Fpgcode = hdnNSCode.Value
         If _dtPage.Rows.Count > 0 Then
             _divbodyStr = "<ul style='padding:0px;margin-top:0px;min-width:230px !important'><span style='line-height: 18px;margin-left:0px;width:100%;box-sizing:border-box;margin-top: 0px;' class='DocSelTitle'><input type='checkbox' id='ChkAll' runat='server' style='float: left;margin-right: 19px;left:6px;top:2px'/>Change Procedure Groups</span> <img id='imgNurseClose' src='../Img/whiteclose.png' title='Close' class='BoxClose' style='background: rgb(100, 93, 93);opacity: unset;width: 14px;background: rgb(211, 71, 27);top:6px; height: 14px;padding:3px;margin-right: 0px;margin-top:18px;'>"
             _divbodyStr = _divbodyStr & "<div style='width:100%;box-sizing:border-box;max-height:265px;margin-bottom:5px;overflow-y:auto'>"
@@ -470,7 +454,6 @@ Partial Class Radiology_ResultPrinting
     ''' "A1234". When all fields are empty, the result is an empty string and adds no filter.
     ''' </summary>
     Private Function GetFilterData() As String
-        Dim sAdvSearch As String = ""
         Dim Filter As String = ""
         Dim rgcPatientNo As String = EscapeFilterValue(txtAptno.Value)
         Dim rgcPatientName As String = EscapeFilterValue(txtadvptname.Value)
@@ -520,8 +503,7 @@ Partial Class Radiology_ResultPrinting
                 Filter += "  [BMC_MOBILENO]  LIKE '%" & rgcmobileNo.Trim & "%' "
             End If
         End If
-        sAdvSearch = Filter.ToString
-        Return sAdvSearch
+        Return Filter
     End Function
     ''' <summary>
     ''' Turns a comma list into a list of quoted values. Surrounding spaces and single quotes are
@@ -621,8 +603,7 @@ Partial Class Radiology_ResultPrinting
                 End If
             End With
         Next
-        Dim last As Char() = New Char(0) {","}
-        BillNo = BillNo.TrimEnd(last)
+        BillNo = BillNo.TrimEnd(","c)
         hidBillslno.Value = BillNo
         ' Page_Load already drew the table for the previous selection during this request, so it
         ' is redrawn here for the new one.
@@ -639,8 +620,7 @@ Partial Class Radiology_ResultPrinting
                 DrawTest(_dtEp)
             End If
         Else
-            Dim _dtEp As New DataTable
-            DrawTest(_dtEp)
+            DrawTest(New DataTable)
         End If
     End Sub
 
@@ -697,25 +677,23 @@ Partial Class Radiology_ResultPrinting
         dataVerification = False
         Verifcheck = False
         Dim TotalCount As Integer = 0
-        Dim _dtuser As New DataTable
+        Dim _dtuser As DataTable
         Dim _menuBLL As New MenuBLL
         Dim strModuleCode As String = "LR"
         ' Menu rights are read for the "LR" module for the current user.
         _dtuser = _menuBLL.GetUserMenuData(Session("HoCode"), Session("UserCode"), Session("UserName"), strModuleCode, "S", "")
         If Not IsNothing(_dtuser) Then
-            If IsNothing(_dtuser) = False Then
-                If _dtuser.Rows.Count > 0 Then
-                    Dim cntVerif As Integer = _dtuser.Select("[CMENU_UNIQUEID]='ALLOW_PROVI_RESULT_PRNT'").Count
-                    If cntVerif > 0 Then
-                        dataVerification = True
-                    End If
-
-                    Dim cntVeriCheck As Integer = _dtuser.Select("[CMENU_UNIQUEID]='ALLOW_TO_VIEW_HIDDEN_RESU'").Count
-                    If cntVeriCheck > 0 Then
-                        Verifcheck = True
-                    End If
-
+            If _dtuser.Rows.Count > 0 Then
+                Dim cntVerif As Integer = _dtuser.Select("[CMENU_UNIQUEID]='ALLOW_PROVI_RESULT_PRNT'").Count
+                If cntVerif > 0 Then
+                    dataVerification = True
                 End If
+
+                Dim cntVeriCheck As Integer = _dtuser.Select("[CMENU_UNIQUEID]='ALLOW_TO_VIEW_HIDDEN_RESU'").Count
+                If cntVeriCheck > 0 Then
+                    Verifcheck = True
+                End If
+
             End If
         End If
 
@@ -731,7 +709,6 @@ Partial Class Radiology_ResultPrinting
                 ' This distinct header table tells the button handlers how many bill headers
                 ' exist. When it is missing from ViewState, they report that nothing is selected.
                 ViewState("HeaderTable") = dt
-                Dim totalheaderRows As Integer = dt.Rows.Count
                 Dim counter As Integer = 1
                 If Not IsNothing(dt) Then
                     If Len(Trim(hidPrint.Value)) > 0 Then
@@ -883,10 +860,8 @@ Partial Class Radiology_ResultPrinting
                                         divExam.Style.Add("white-space", "nowrap")
                                         divExam.Style.Add("text-overflow", "ellipsis")
                                         divExam.Style.Add("overflow", "hidden")
-                                        Dim divExamValue As String = dw("ResultTest").ToString()
-
                                         divExam.Attributes.Add("title", dw("ResultTest").ToString())
-                                        divExam.InnerText = divExamValue
+                                        divExam.InnerText = dw("ResultTest").ToString()
                                         td_date_head_rep_data.Controls.Add(divExam)
                                         tr_left_det.Controls.Add(td_date_head_rep_data)
                                         Dim td_RepStatus As New HtmlGenericControl("td")
@@ -906,7 +881,7 @@ Partial Class Radiology_ResultPrinting
                                             Case "P"
                                                 repstatus = "Provisional"
                                         End Select
-                                        td_RepStatus.InnerText = repstatus.ToString()
+                                        td_RepStatus.InnerText = repstatus
                                         tr_left_det.Controls.Add(td_RepStatus)
 
                                         tblMasterItems.Controls.Add(tr_left_det)
@@ -966,11 +941,7 @@ Partial Class Radiology_ResultPrinting
                 Dim total As Double = Val(ViewState("TotalCount"))
                 For i As Integer = 0 To _dtHeader.Rows.Count - 1
                     For j As Integer = 1 To CInt(total)
-                        Dim chkTest As HtmlInputCheckBox = New HtmlInputCheckBox()
-                        chkTest = tblMasterItems.FindControl("chkTest_" & j & "_" & i)
-
-                        Dim hidResStat As HtmlInputHidden = New HtmlInputHidden()
-                        hidResStat = tblMasterItems.FindControl("hidresstat_" & j & "_" & i)
+                        Dim chkTest As HtmlInputCheckBox = tblMasterItems.FindControl("chkTest_" & j & "_" & i)
                         If Not IsNothing(chkTest) Then
                             If chkTest.Checked Then
 
@@ -1045,11 +1016,7 @@ Partial Class Radiology_ResultPrinting
             Dim total As Double = Val(ViewState("TotalCount"))
             For i As Integer = 0 To _dtHeader.Rows.Count - 1
                 For j As Integer = 1 To CInt(total)
-                    Dim chkTest As HtmlInputCheckBox = New HtmlInputCheckBox()
-                    chkTest = tblMasterItems.FindControl("chkTest_" & j & "_" & i)
-
-                    Dim hidResStat As HtmlInputHidden = New HtmlInputHidden()
-                    hidResStat = tblMasterItems.FindControl("hidresstat_" & j & "_" & i)
+                    Dim chkTest As HtmlInputCheckBox = tblMasterItems.FindControl("chkTest_" & j & "_" & i)
                     If Not IsNothing(chkTest) Then
                         If chkTest.Checked Then
                             Dim _dto As New RadiologyResultDeliveryDTO
@@ -1120,11 +1087,7 @@ Partial Class Radiology_ResultPrinting
             Dim total As Double = Val(ViewState("TotalCount"))
             For i As Integer = 0 To _dtHeader.Rows.Count - 1
                 For j As Integer = 1 To CInt(total)
-                    Dim chkTest As HtmlInputCheckBox = New HtmlInputCheckBox()
-                    chkTest = tblMasterItems.FindControl("chkTest_" & j & "_" & i)
-
-                    Dim hidResStat As HtmlInputHidden = New HtmlInputHidden()
-                    hidResStat = tblMasterItems.FindControl("hidresstat_" & j & "_" & i)
+                    Dim chkTest As HtmlInputCheckBox = tblMasterItems.FindControl("chkTest_" & j & "_" & i)
                     If Not IsNothing(chkTest) Then
                         If chkTest.Checked Then
                             Dim _dto As New RadiolyPrintStatusDTO
@@ -1148,10 +1111,9 @@ Partial Class Radiology_ResultPrinting
             ' Each preview, print, reprint or mail request replaces it, so only the latest
             ' selection is seen there.
             Session("PrintData") = dtPrint
-            Dim _printURL As String = ""
             ' PrintStat=Y is passed only on this path, where print status is saved before the
             ' preview opens.
-            _printURL = "RadiologyResultPrintPreview.aspx?Page=ResultPrint&PrintStat=Y"
+            Dim _printURL As String = "RadiologyResultPrintPreview.aspx?Page=ResultPrint&PrintStat=Y"
             If _dtPrinted.Count > 0 Then
                 ' Print status is written only for the ticked tests, and the print preview opens
                 ' only when the save reports success. With nothing ticked, no status is saved and
@@ -1197,11 +1159,7 @@ Partial Class Radiology_ResultPrinting
         Dim total As Double = Val(ViewState("TotalCount"))
         For i As Integer = 0 To _dtHeader.Rows.Count - 1
             For j As Integer = 1 To CInt(total)
-                Dim chkTest As HtmlInputCheckBox = New HtmlInputCheckBox()
-                chkTest = tblMasterItems.FindControl("chkTest_" & j & "_" & i)
-
-                Dim hidResStat As HtmlInputHidden = New HtmlInputHidden()
-                hidResStat = tblMasterItems.FindControl("hidresstat_" & j & "_" & i)
+                Dim chkTest As HtmlInputCheckBox = tblMasterItems.FindControl("chkTest_" & j & "_" & i)
                 If Not IsNothing(chkTest) Then
                     If chkTest.Checked Then
 
@@ -1219,9 +1177,8 @@ Partial Class Radiology_ResultPrinting
                 End If
             Next
         Next
-        Dim _printURL As String = ""
         ' This is the reprint path: no print status is saved, and PrintStat=D is passed.
-        _printURL = "RadiologyResultPrintPreview.aspx?Page=ResultPrint&PrintStat=D"
+        Dim _printURL As String = "RadiologyResultPrintPreview.aspx?Page=ResultPrint&PrintStat=D"
         'For print
         Session("PrintData") = dtPrint
         If dtPrint.Rows.Count > 0 Then
@@ -1462,8 +1419,7 @@ Partial Class Radiology_ResultPrinting
                     _genFn.RunScript(Me, "ShowError('Warning','Please select any bill');", False)
                     Exit Sub
                 End If
-                Dim _printURL As String = ""
-                _printURL = "RadiologyResultPrintPreview.aspx?Page=ResultIndex"
+                Dim _printURL As String = "RadiologyResultPrintPreview.aspx?Page=ResultIndex"
                 ' Index data travels in Session("IndexData"), separate from PrintData.
                 Session("IndexData") = _dtAllIndex
                 If _dtAllIndex.Rows.Count > 0 Then
